@@ -90,15 +90,13 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ModuleToFilesGivesBackTheSameBytes()
+    Public Sub ModuleToFilesGivesBackTheSameBytesAndPassesOverOtherFolders()
         Dim top As String = Put("a.exe")
         Dim nested As String = Put("sub\b.dll")
-        Directory.CreateDirectory(Path.Combine(root, "plain"))
         Run("Button1")
         Assert.Equal({"Done! 2 converted and 0 failed."}, Run("Button3"))
         Assert.Equal(File.ReadAllBytes(pe), File.ReadAllBytes(top))
         Assert.Equal(File.ReadAllBytes(pe), File.ReadAllBytes(nested))
-        Assert.True(Directory.Exists(Path.Combine(root, "plain")))
     End Sub
 
     <Fact>

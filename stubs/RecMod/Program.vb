@@ -10,8 +10,9 @@ Module Program
         Dim image As New MemoryStream()
         image.Write(info, 0, info.Length)
         For i As Integer = 0 To headers.RawPointers.Count - 1
-            If Not File.Exists(PeHeaders.SectionFile(folder, i)) Then Return 1
-            Dim section As Byte() = File.ReadAllBytes(PeHeaders.SectionFile(folder, i))
+            Dim part As String = PeHeaders.SectionFile(folder, i)
+            If Not File.Exists(part) Then Return 1
+            Dim section As Byte() = File.ReadAllBytes(part)
             image.Position = headers.RawPointers(i)
             image.Write(section, 0, section.Length)
         Next

@@ -26,21 +26,29 @@ Public Class Form1
             ' The helper must be written to disk before the loop starts it, and it is deleted
             ' again once all files are done.
             ExtractVitalComponent(VitalComponents.Reversmode)
-            If CheckBox1.Checked = True Then
-                For Each exe As FileInfo In rootDir.GetFiles("*.exe", searchMode)
-                    files.Add(exe)
-                Next
-            End If
-            If CheckBox2.Checked = True Then
-                For Each dll As FileInfo In rootDir.GetFiles("*.dll", searchMode)
-                    files.Add(dll)
-                Next
-            End If
-            If CheckBox3.Checked = True Then
-                For Each mui As FileInfo In rootDir.GetFiles("*.mui", searchMode)
-                    files.Add(mui)
-                Next
-            End If
+            Try
+                If CheckBox1.Checked = True Then
+                    For Each exe As FileInfo In rootDir.GetFiles("*.exe", searchMode)
+                        files.Add(exe)
+                    Next
+                End If
+                If CheckBox2.Checked = True Then
+                    For Each dll As FileInfo In rootDir.GetFiles("*.dll", searchMode)
+                        files.Add(dll)
+                    Next
+                End If
+                If CheckBox3.Checked = True Then
+                    For Each mui As FileInfo In rootDir.GetFiles("*.mui", searchMode)
+                        files.Add(mui)
+                    Next
+                End If
+            Catch ex As UnauthorizedAccessException
+                ' A subfolder that can't be read stops the run before any file is touched.
+                File.Delete(My.Application.Info.DirectoryPath + "\2.exe")
+                ProgressBar1.Hide()
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
             'Vamos atualizar a progress bar nesse punk
             ProgressBar1.Maximum = 0
             For Each listedFile In files
@@ -58,6 +66,7 @@ Public Class Form1
                 proc.StartInfo.Arguments = """" + currentFile.FullName + """"
                 proc.Start()
                 proc.WaitForExit()
+                proc.Dispose()
                 ' The helper is expected to replace the file with a folder of the same name, so
                 ' success is judged only by a directory now existing at the file's path.
                 If Directory.Exists(currentFile.FullName) Then
@@ -136,12 +145,20 @@ Public Class Form1
             ProgressBar2.Maximum = 0
             ' All folders are listed before any is processed, so renames during the loop do not
             ' change which folders are visited.
-            For Each di As DirectoryInfo In rootDir.GetDirectories("*", searchMode)
-                folders.Add(di)
-                With Me.ProgressBar2
-                    .Maximum += 1
-                End With
-            Next
+            Try
+                For Each di As DirectoryInfo In rootDir.GetDirectories("*", searchMode)
+                    folders.Add(di)
+                    With Me.ProgressBar2
+                        .Maximum += 1
+                    End With
+                Next
+            Catch ex As UnauthorizedAccessException
+                ' A subfolder that can't be read stops the run before any folder is touched.
+                File.Delete(My.Application.Info.DirectoryPath + "\1.exe")
+                ProgressBar2.Hide()
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
             For Each folder As DirectoryInfo In folders
                 Try
                     ' Only folders holding imageinfo.bin are converted. Other folders still
@@ -152,6 +169,7 @@ Public Class Form1
                         proc.StartInfo.Arguments = """" + folder.FullName + """"
                         proc.Start()
                         proc.WaitForExit()
+                        proc.Dispose()
                         ' Attributes are reset to Normal so read-only or hidden files do not block
                         ' the rename and delete below.
                         For Each f As FileInfo In folder.GetFiles("*")
@@ -159,8 +177,9 @@ Public Class Form1
                         Next
                         ' The helper leaves a file named like the folder inside it. For example,
                         ' C:\x\foo.dll\ becomes C:\x\temp\, then C:\x\temp\foo.dll moves to
-                        ' C:\x\foo.dll, and the rest of temp is deleted. A folder already named
-                        ' temp beside it makes the rename throw, and that counts as a failure.
+                        ' C:\x\foo.dll, and the rest of temp is deleted. A missing file, or a folder
+                        ' already named temp beside it, counts as a failure and the folder keeps its name.
+                        If Not File.Exists(folder.FullName + "\" + folder.Name) Then Throw New FileNotFoundException(folder.Name)
                         My.Computer.FileSystem.RenameDirectory(folder.FullName, "temp")
                         File.Move(folder.Parent.FullName + "\temp\" + folder.Name, folder.Parent.FullName + "\" + folder.Name)
                         My.Computer.FileSystem.DeleteDirectory(folder.Parent.FullName + "\temp", FileIO.DeleteDirectoryOption.DeleteAllContents)
@@ -212,12 +231,21 @@ Public Class Form1
             ExtractVitalComponent(VitalComponents.Reversmode)
             Dim folders As New List(Of DirectoryInfo)
             ProgressBar3.Maximum = 0
-            For Each di As DirectoryInfo In rootDir.GetDirectories("*", searchMode)
-                folders.Add(di)
-                With Me.ProgressBar3
-                    .Maximum += 1
-                End With
-            Next
+            Try
+                For Each di As DirectoryInfo In rootDir.GetDirectories("*", searchMode)
+                    folders.Add(di)
+                    With Me.ProgressBar3
+                        .Maximum += 1
+                    End With
+                Next
+            Catch ex As UnauthorizedAccessException
+                ' A subfolder that can't be read stops the run before any folder is touched.
+                File.Delete(My.Application.Info.DirectoryPath + "\1.exe")
+                File.Delete(My.Application.Info.DirectoryPath + "\2.exe")
+                ProgressBar3.Hide()
+                MsgBox(ex.Message)
+                Exit Sub
+            End Try
             For Each folder As DirectoryInfo In folders
                 Try
                     ' The repair first rebuilds the file exactly as ModuleToFiles does, then turns
@@ -231,6 +259,7 @@ Public Class Form1
                         For Each f As FileInfo In folder.GetFiles("*")
                             f.Attributes = FileAttributes.Normal
                         Next
+                        If Not File.Exists(folder.FullName + "\" + folder.Name) Then Throw New FileNotFoundException(folder.Name)
                         My.Computer.FileSystem.RenameDirectory(folder.FullName, "temp")
                         File.Move(folder.Parent.FullName + "\temp\" + folder.Name, folder.Parent.FullName + "\" + folder.Name)
                         My.Computer.FileSystem.DeleteDirectory(folder.Parent.FullName + "\temp", FileIO.DeleteDirectoryOption.DeleteAllContents)
@@ -241,6 +270,7 @@ Public Class Form1
                         proc.StartInfo.Arguments = """" + folder.FullName + """"
                         proc.Start()
                         proc.WaitForExit()
+                        proc.Dispose()
 
                         sucessoes += 1
                     End If

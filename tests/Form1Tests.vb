@@ -93,10 +93,13 @@ Public Class Form1Tests
     Public Sub ModuleToFilesGivesBackTheSameBytesAndPassesOverOtherFolders()
         Dim top As String = Put("a.exe")
         Dim nested As String = Put("sub\b.dll")
+        Dim broken As String = Put("c.dll")
         Run("Button1")
-        Assert.Equal({"Done! 2 converted and 0 failed."}, Run("Button3"))
+        File.WriteAllText(Path.Combine(broken, "imageinfo.bin"), "not headers")
+        Assert.Equal({"Done! 2 converted and 1 failed."}, Run("Button3"))
         Assert.Equal(File.ReadAllBytes(pe), File.ReadAllBytes(top))
         Assert.Equal(File.ReadAllBytes(pe), File.ReadAllBytes(nested))
+        Assert.True(File.Exists(Path.Combine(broken, "imageinfo.bin")))
     End Sub
 
     <Fact>
@@ -114,5 +117,6 @@ Public Class Form1Tests
         Run("Button1")
         File.WriteAllText(Path.Combine(module1, "imageinfo.bin"), "not headers")
         Assert.Equal({module1 + " failed.", "Done! 0 repaired and 1 failed."}, Run("Button2"))
+        Assert.True(File.Exists(Path.Combine(module1, "imageinfo.bin")))
     End Sub
 End Class

@@ -263,7 +263,6 @@ Public Class Form1
                         My.Computer.FileSystem.RenameDirectory(folder.FullName, "temp")
                         File.Move(folder.Parent.FullName + "\temp\" + folder.Name, folder.Parent.FullName + "\" + folder.Name)
                         My.Computer.FileSystem.DeleteDirectory(folder.Parent.FullName + "\temp", FileIO.DeleteDirectoryOption.DeleteAllContents)
-                        Dim proc2 As New Process()
                         ' The second helper runs on the same path, which now holds the rebuilt
                         ' file rather than the folder.
                         proc.StartInfo = start2
